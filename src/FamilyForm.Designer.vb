@@ -75,7 +75,6 @@ Partial Class FamilyForm
         '
         'Tabjps
         '
-        Me.Tabjps.Controls.Add(Me.SplitContainer1)
         Me.Tabjps.Location = New System.Drawing.Point(4, 22)
         Me.Tabjps.Name = "Tabjps"
         Me.Tabjps.Padding = New System.Windows.Forms.Padding(3)

@@ -2,7 +2,7 @@ Imports CXUCSYSDLL
 Public Class FamilyForm
     Private SysAPIObj As UcSysAPI
     Private Function NewSysAPIObj() As UcSysAPI
-        SysAPIObj = New UcSysAPI("http://203.0.113.10", "50001")
+        SysAPIObj = New UcSysAPI(ConfigurationManager.AppSettings("SysAPIUrl"), "50001")
         Return SysAPIObj
     End Function
     Private Sub ShowFamilyDlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -17,7 +17,7 @@ Public Class OnLineFamilyClass
     ''' the caller.
     ''' </summary>
     Public Function NewSysAPIObj() As CXUCSYSDLL.UcSysAPI
-        SysAPIObj = New CXUCSYSDLL.UcSysAPI("http://192.168.0.108:1688", "200002", "<password>")
+        SysAPIObj = New CXUCSYSDLL.UcSysAPI(ConfigurationManager.AppSettings("OnLineFamilyUrl"), "200002", "<password>")
 
         Dim Obj As Object
         Obj = SysAPIObj.GetFileDirectoryList("工作空间", "其他文档", 1, 20)

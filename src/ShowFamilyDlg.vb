@@ -9,6 +9,7 @@ Public Class ShowFamilyDlg
     Private FamilyCol As Collection
     Private BmpCol As Collection
     Private DownLoadPath As String = ""
+    Private ShownDireId As String
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Me.DialogResult = DialogResult.OK
@@ -33,7 +34,7 @@ Public Class ShowFamilyDlg
     End Sub
 
     Private Function NewSysAPIObj() As UcSysAPI
-        SysAPIObj = New UcSysAPI("http://203.0.113.10", "50001")
+        SysAPIObj = New UcSysAPI(ConfigurationManager.AppSettings("SysAPIUrl"), "50001")
         Return SysAPIObj
     End Function
 
@@ -144,18 +145,19 @@ Public Class ShowFamilyDlg
                 Dim filedire As CXUCSYSDLL.Model.FileAndDirectoryInfo = tmpcol(i)
                 Dim fdl_2 As CXUCSYSDLL.Model.FileDetail = SysAPIObj.GetDownloadFileInfo(filedire.FileID)
                 Dim bomp As Bitmap = ClientCXJsonAccess.DownloadToBitmap(fdl_2.TempDownUrl)
-                Dim imageitem As New ImageItem(filedire.FileName, bomp, False)
+                Dim imageitem As New ImageItem(filedire.FileName, bomp, True)
                 imageitemlist.Add(imageitem)
             Next
             ' A folder with no pictures leaves the previous gallery data in place.
             Gridfamily.DataSource = imageitemlist
+            ShownDireId = direId
         End If
 
     End Sub
     Private Sub DownFile(ParentId As String, filename As String, familyCol As Collection)
         ' Preview and component share a name apart from the extension, e.g. "door.png" looks up
-        ' "door.jpg"; Replace swaps every ".png" in the name.
-        Dim tmpname As String = filename.Replace(".png", ".jpg")
+        ' "door.rfa"; Replace swaps every ".png" in the name.
+        Dim tmpname As String = filename.Replace(".png", ".rfa")
         If familyCol.Contains(ParentId) Then
             Dim tmpcol As Collection = familyCol(ParentId)
             If tmpcol.Contains(tmpname) Then
@@ -166,6 +168,10 @@ Public Class ShowFamilyDlg
                 Dim IsDownOK As Boolean = ClientCXJsonAccess.HttpDownload(fdl_2.TempDownUrl, targetPath)
             End If
         End If
+    End Sub
+    Private Sub WinExplorerView1_ContextButtonClick(sender As Object, e As DevExpress.Utils.ContextItemClickEventArgs) Handles WinExplorerView1.ContextButtonClick
+        Dim item As ImageItem = WinExplorerView1.GetRow(e.DataItem)
+        DownFile(ShownDireId, item.FamilyName, FamilyCol)
     End Sub
     ''' <summary>
     ''' Returns the full path inside the download folder, or Nothing when fileName is rooted or
