@@ -24,7 +24,7 @@ Public Module DocServer
                     Do
                         Answer(listener.GetContext(), root)
                     Loop
-                Catch ex As Exception When Not listener.IsListening
+                Catch ex As HttpListenerException
                 End Try
             End Sub) With {.IsBackground = True}
         thread.Start()
