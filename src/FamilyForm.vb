@@ -20,6 +20,12 @@ Public Class FamilyForm
 
         Dim FilePage As Model.FilePage = Me.SysAPIObj.GetFileDirectoryList("", "", 1, 20)
         If FilePage Is Nothing Then Return
+        '后续各页接在第一页之后，直到某页不满20条
+        Dim NextPage As Model.FilePage = FilePage
+        Do While NextPage IsNot Nothing AndAlso NextPage.FileList.Count = 20
+            NextPage = Me.SysAPIObj.GetFileDirectoryList("", "", FilePage.FileList.Count \ 20 + 1, 20)
+            If NextPage IsNot Nothing Then FilePage.FileList.AddRange(NextPage.FileList)
+        Loop
         For i As Integer = 0 To FilePage.FileList.Count - 1
             Dim FileInfo As Model.FileAndDirectoryInfo = FilePage.FileList(i)
             If FileInfo.FileType = "File" Then
@@ -104,6 +110,7 @@ Public Class FamilyForm
     Private Sub LoadFile(direId As String, BmpCol As Collection, ByRef TableLayoutPnl As TableLayoutPanel, ByRef pnl As Panel)
         TableLayoutPnl.Controls.Clear()
         pnl.Controls.Clear()
+        TableLayoutPnl.Tag = direId
         If BmpCol.Contains(direId) = False Then Return
 
         Dim col As Collection = BmpCol(direId)
@@ -156,10 +163,13 @@ Public Class FamilyForm
         LallRecords.Location = New System.Drawing.Point(305, 12)
     End Sub
     Private Sub DownLoadEvent(ParentId As String, filename As String, userctl As UserCtrlFamilyShow)
-        Call DownFile(ParentId, filename, FamilyCol)
-        userctl.SetEnble(False)
+        If DownFile(ParentId, filename, FamilyCol) Then
+            userctl.SetEnble(False)
+        Else
+            MsgBox(filename.Replace(".png", "") & " 下载失败")
+        End If
     End Sub
-    Private Sub DownFile(ParentId As String, filename As String, familyCol As Collection)
+    Private Function DownFile(ParentId As String, filename As String, familyCol As Collection) As Boolean
         If familyCol.Contains(ParentId) = True Then
             Dim col As Collection = familyCol(ParentId)
             Dim rfaName As String = filename.Replace(".png", ".rfa")
@@ -168,9 +178,11 @@ Public Class FamilyForm
                 Dim fileinfo As Model.FileAndDirectoryInfo = col(rfaName)
                 Dim detail As Model.FileDetail = Me.SysAPIObj.GetDownloadFileInfo(fileinfo.FileID)
                 Dim r2 As Boolean = ClientCXJsonAccess.HttpDownload(detail.NewTempDownUrl(), DownLoadPath & rfaName)
+                Return r2
             End If
         End If
-    End Sub
+        Return False
+    End Function
     Private Sub TabControlType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControlType.SelectedIndexChanged
         If TabControlType.SelectedTab Is Nothing Then Return
         If TabControlType.SelectedTab.Controls.Count = 0 Then
@@ -247,9 +259,8 @@ Public Class FamilyForm
         If BmpCol Is Nothing Then Return
         Dim splitCtrl As SplitContainer = TabControlType.SelectedTab.Controls(0)
         Dim TableLayoutPnl As TableLayoutPanel = splitCtrl.Panel2.Controls("TableLayoutPnl")
-        If TableLayoutPnl.Controls.Count = 0 Then Return
-        Dim familyShow As UserCtrlFamilyShow = TableLayoutPnl.Controls(0)
-        Dim ParentId As String = familyShow.GetParentId
+        If TableLayoutPnl.Tag Is Nothing Then Return
+        Dim ParentId As String = TableLayoutPnl.Tag
         TableLayoutPnl.Controls.Clear()
         If BmpCol.Contains(ParentId) = False Then Return
         Dim col As Collection = BmpCol(ParentId)
@@ -274,6 +285,7 @@ Public Class FamilyForm
         Dim btn As Button = sender
         Dim pageBox As TextBox = btn.Parent.Controls(3)
         Dim total As Integer = 1
+        If Not Integer.TryParse(pageBox.Text, Nothing) Then Return
         If total = pageBox.Text Then Return
 
         pageBox.Text = CInt(pageBox.Text) - 1
@@ -283,6 +295,7 @@ Public Class FamilyForm
         Dim btn As Button = sender
         Dim pageBox As TextBox = btn.Parent.Controls(3)
         If pageBox.Text = pageBox.Name Then Return
+        If Not Integer.TryParse(pageBox.Text, Nothing) Then Return
         pageBox.Text = CInt(pageBox.Text) + 1
 
     End Sub

@@ -49,6 +49,12 @@ Public Class ShowFamilyDlg
         Dim FilePage As CXUCSYSDLL.Model.FilePage = SysAPIObj.GetFileDirectoryList("", "", 1, 20)
         ' With no page, all three collections stay empty and the tree shows nothing.
         If FilePage Is Nothing Then Exit Sub
+        ' The following pages join the first until one comes back short of 20 entries.
+        Dim NextPage As CXUCSYSDLL.Model.FilePage = FilePage
+        Do While NextPage IsNot Nothing AndAlso NextPage.FileList.Count = 20
+            NextPage = SysAPIObj.GetFileDirectoryList("", "", FilePage.FileList.Count \ 20 + 1, 20)
+            If NextPage IsNot Nothing Then FilePage.FileList.AddRange(NextPage.FileList)
+        Loop
         For i = 0 To FilePage.FileList.Count - 1
             Dim filedire As CXUCSYSDLL.Model.FileAndDirectoryInfo = FilePage.FileList(i)
             If filedire.FileType = "File" Then
@@ -134,6 +140,7 @@ Public Class ShowFamilyDlg
 
     Private Sub LoadFile(direId As String, BmpCol As Collection)
         Gridfamily.Controls.Clear()
+        Gridfamily.DataSource = Nothing
         If BmpCol.Contains(direId) Then
             Dim tmpcol As Collection = BmpCol(direId)
             If tmpcol Is Nothing OrElse tmpcol.Count = 0 Then
@@ -148,7 +155,6 @@ Public Class ShowFamilyDlg
                 Dim imageitem As New ImageItem(filedire.FileName, bomp, True)
                 imageitemlist.Add(imageitem)
             Next
-            ' A folder with no pictures leaves the previous gallery data in place.
             Gridfamily.DataSource = imageitemlist
             ShownDireId = direId
         End If
@@ -166,6 +172,7 @@ Public Class ShowFamilyDlg
                 Dim targetPath As String = ResolveDownloadTarget(tmpname)
                 If targetPath Is Nothing Then Exit Sub
                 Dim IsDownOK As Boolean = ClientCXJsonAccess.HttpDownload(fdl_2.TempDownUrl, targetPath)
+                If Not IsDownOK Then MsgBox(filename.Replace(".png", "") & " 下载失败")
             End If
         End If
     End Sub

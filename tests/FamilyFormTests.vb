@@ -31,6 +31,16 @@ Public Class FamilyFormTests
     End Sub
 
     <Fact>
+    Sub OpenLoadsEveryPageOfALargeLibrary()
+        Dim folders As String() = Nothing
+        Serving(LargeLibrary(folders), Sub()
+                                           Using large As FamilyForm = Open(Of FamilyForm)()
+                                               Assert.Equal(folders, Names(Tree(large).Nodes))
+                                           End Using
+                                       End Sub)
+    End Sub
+
+    <Fact>
     Sub SwitchingTabsBuildsEachTabsTreeOnceAndReloadsItLater()
         Tree(Window).Nodes(1).Expand()
         Window.TabControlType.SelectedIndex = 1
@@ -62,6 +72,10 @@ Public Class FamilyFormTests
         Assert.Equal("1", Panel("pnl")(3).Text)
         CType(Panel("pnl")(0), Button).PerformClick()
         Assert.Equal("1", Panel("pnl")(3).Text)
+        Panel("pnl")(3).Text = "一"
+        CType(Panel("pnl")(0), Button).PerformClick()
+        CType(Panel("pnl")(1), Button).PerformClick()
+        Assert.Equal("一", Panel("pnl")(3).Text)
     End Sub
 
     <Fact>
@@ -76,10 +90,24 @@ Public Class FamilyFormTests
     End Sub
 
     <Fact>
+    Sub LoadingATileWithoutAComponentSaysSoAndLeavesItEnabled()
+        Window.TabControlType.SelectedIndex = 1
+        ClickNode(Tree(Window), Tree(Window).Nodes(0))
+        Dim tile As UserCtrlFamilyShow = Panel("TableLayoutPnl")(0)
+        Assert.Equal("蝶阀", tile.LabFamilyName.Text)
+        Assert.True(ShowsMessage(Sub() tile.BtnLoad.PerformClick()))
+        Assert.True(tile.BtnLoad.Enabled)
+    End Sub
+
+    <Fact>
     Sub SearchKeepsTheTilesWhoseNamesContainTheText()
         OpenDoors(Tree(Window))
         Window.txtseach.Text = "双"
         Assert.Equal({"双扇门"}, TileNames())
+        Window.txtseach.Text = "窗"
+        Assert.Empty(TileNames())
+        Window.txtseach.Text = ""
+        Assert.Equal({"单扇门", "双扇门"}, TileNames())
     End Sub
 
     <Fact>
@@ -90,13 +118,10 @@ Public Class FamilyFormTests
 
     <Fact>
     Sub WithoutTheServerTheWindowOpensWithEmptyTrees()
-        StopServer()
-        Try
-            Using alone As FamilyForm = Open(Of FamilyForm)()
-                Assert.Empty(Tree(alone).Nodes)
-            End Using
-        Finally
-            StartServer()
-        End Try
+        Serving(Nothing, Sub()
+                             Using alone As FamilyForm = Open(Of FamilyForm)()
+                                 Assert.Empty(Tree(alone).Nodes)
+                             End Using
+                         End Sub)
     End Sub
 End Class

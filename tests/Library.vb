@@ -4,14 +4,52 @@ Module Library
     Friend ReadOnly ProgramFolder As String = IO.Path.GetDirectoryName(GetType(FamilyForm).Assembly.Location)
     Private ReadOnly SampleFolder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "SampleLibrary")
 
-    Sub StartServer()
-        If Server Is Nothing Then Server = DocServer.Start(New Uri(ConfigurationManager.AppSettings("SysAPIUrl")).Port, SampleFolder)
+    Sub StartServer(Optional folder As String = Nothing)
+        If Server Is Nothing Then Server = DocServer.Start(New Uri(ConfigurationManager.AppSettings("SysAPIUrl")).Port, If(folder, SampleFolder))
     End Sub
 
     Sub StopServer()
         Server.Close()
         Server = Nothing
     End Sub
+
+    ''' <summary>Runs action with the server on folder, or with none where folder is Nothing, then serves the sample again.</summary>
+    Sub Serving(folder As String, action As Action)
+        StopServer()
+        Try
+            If folder IsNot Nothing Then StartServer(folder)
+            action()
+        Finally
+            If folder IsNot Nothing Then StopServer()
+            StartServer()
+        End Try
+    End Sub
+
+    ''' <summary>Makes a library whose 土建 holds 25 folders, more than one page of 20 entries; gives their names.</summary>
+    Function LargeLibrary(ByRef names As String()) As String
+        Dim folder As String = IO.Path.Combine(ProgramFolder, "LargeLibrary")
+        names = Enumerable.Range(1, 25).Select(Function(i) i.ToString("00")).ToArray()
+        For Each name As String In names
+            IO.Directory.CreateDirectory(IO.Path.Combine(folder, "土建", name))
+        Next
+        Return folder
+    End Function
+
+    ''' <summary>Runs action and closes the message box that it shows; tells whether it showed one.</summary>
+    Function ShowsMessage(action As Action) As Boolean
+        Dim shown As Boolean = False
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(window) window.Modal).ToList()
+                                           shown = True
+                                           box.Close()
+                                       Next
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Return shown
+    End Function
 
     ''' <summary>Shows a new window as the program would, so that it loads.</summary>
     Function Open(Of T As {Form, New})() As T

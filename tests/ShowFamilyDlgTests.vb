@@ -17,6 +17,16 @@ Public Class ShowFamilyDlgTests
     End Sub
 
     <Fact>
+    Sub OpenLoadsEveryPageOfALargeLibrary()
+        Dim folders As String() = Nothing
+        Serving(LargeLibrary(folders), Sub()
+                                           Using large As ShowFamilyDlg = Open(Of ShowFamilyDlg)()
+                                               Assert.Equal(folders, Names(large.TreeViewFamilyType.Nodes))
+                                           End Using
+                                       End Sub)
+    End Sub
+
+    <Fact>
     Sub SwitchingTabsReloadsTheTreeWithTheTabsFolders()
         Dialog.TabControlType.SelectedIndex = 1
         Assert.Equal({"阀门"}, Names(Dialog.TreeViewFamilyType.Nodes))

@@ -58,7 +58,7 @@ Namespace DevExpress.XtraGrid
             Set(value As IList)
                 _DataSource = value
                 Controls.Clear()
-                For rowHandle As Integer = 0 To value.Count - 1
+                For rowHandle As Integer = 0 To If(value Is Nothing, 0, value.Count) - 1
                     Controls.Add(MainView.CreateTile(rowHandle, value(rowHandle)))
                 Next
             End Set
