@@ -32,12 +32,11 @@ Public Class FamilyFormTests
 
     <Fact>
     Sub OpenLoadsEveryPageOfALargeLibrary()
-        Dim folders As String() = Nothing
-        Serving(LargeLibrary(folders), Sub()
-                                           Using large As FamilyForm = Open(Of FamilyForm)()
-                                               Assert.Equal(folders, Names(Tree(large).Nodes))
-                                           End Using
-                                       End Sub)
+        Serving(LargeLibrary(), Sub()
+                                    Using large As FamilyForm = Open(Of FamilyForm)()
+                                        Assert.Equal(LargeFolders, Names(Tree(large).Nodes))
+                                    End Using
+                                End Sub)
     End Sub
 
     <Fact>

@@ -25,11 +25,13 @@ Module Library
         End Try
     End Sub
 
-    ''' <summary>Makes a library whose 土建 holds 25 folders, more than one page of 20 entries; gives their names.</summary>
-    Function LargeLibrary(ByRef names As String()) As String
+    ''' <summary>The 25 folders of LargeLibrary's 土建, more than one page of 20 entries.</summary>
+    Friend ReadOnly LargeFolders As String() = Enumerable.Range(1, 25).Select(Function(i) i.ToString("00")).ToArray()
+
+    ''' <summary>Makes a library whose 土建 holds LargeFolders.</summary>
+    Function LargeLibrary() As String
         Dim folder As String = IO.Path.Combine(ProgramFolder, "LargeLibrary")
-        names = Enumerable.Range(1, 25).Select(Function(i) i.ToString("00")).ToArray()
-        For Each name As String In names
+        For Each name As String In LargeFolders
             IO.Directory.CreateDirectory(IO.Path.Combine(folder, "土建", name))
         Next
         Return folder

@@ -18,12 +18,11 @@ Public Class ShowFamilyDlgTests
 
     <Fact>
     Sub OpenLoadsEveryPageOfALargeLibrary()
-        Dim folders As String() = Nothing
-        Serving(LargeLibrary(folders), Sub()
-                                           Using large As ShowFamilyDlg = Open(Of ShowFamilyDlg)()
-                                               Assert.Equal(folders, Names(large.TreeViewFamilyType.Nodes))
-                                           End Using
-                                       End Sub)
+        Serving(LargeLibrary(), Sub()
+                                    Using large As ShowFamilyDlg = Open(Of ShowFamilyDlg)()
+                                        Assert.Equal(LargeFolders, Names(large.TreeViewFamilyType.Nodes))
+                                    End Using
+                                End Sub)
     End Sub
 
     <Fact>
