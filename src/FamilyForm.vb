@@ -5,7 +5,7 @@ Public Class FamilyForm
         SysAPIObj = New UcSysAPI(ConfigurationManager.AppSettings("SysAPIUrl"), "50001")
         Return SysAPIObj
     End Function
-    Private Sub ShowFamilyDlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FamilyForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call NewSysAPIObj()
 
         DownLoadPath = Reflection.Assembly.GetExecutingAssembly().Location & "\..\RFA\"
