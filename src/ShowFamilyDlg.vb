@@ -150,9 +150,9 @@ Public Class ShowFamilyDlg
             ' Each picture costs two server requests on the UI thread.
             For i = 1 To tmpcol.Count
                 Dim filedire As CXUCSYSDLL.Model.FileAndDirectoryInfo = tmpcol(i)
-                Dim fdl_2 As CXUCSYSDLL.Model.FileDetail = SysAPIObj.GetDownloadFileInfo(filedire.FileID)
-                Dim bomp As Bitmap = ClientCXJsonAccess.DownloadToBitmap(fdl_2.TempDownUrl)
-                Dim imageitem As New ImageItem(filedire.FileName, bomp, True)
+                Dim detail As CXUCSYSDLL.Model.FileDetail = SysAPIObj.GetDownloadFileInfo(filedire.FileID)
+                Dim image As Bitmap = ClientCXJsonAccess.DownloadToBitmap(detail.TempDownUrl)
+                Dim imageitem As New ImageItem(filedire.FileName, image, True)
                 imageitemlist.Add(imageitem)
             Next
             Gridfamily.DataSource = imageitemlist
@@ -168,10 +168,10 @@ Public Class ShowFamilyDlg
             Dim tmpcol As Collection = familyCol(ParentId)
             If tmpcol.Contains(tmpname) Then
                 Dim filedire As CXUCSYSDLL.Model.FileAndDirectoryInfo = tmpcol(tmpname)
-                Dim fdl_2 As CXUCSYSDLL.Model.FileDetail = SysAPIObj.GetDownloadFileInfo(filedire.FileID)
+                Dim detail As CXUCSYSDLL.Model.FileDetail = SysAPIObj.GetDownloadFileInfo(filedire.FileID)
                 Dim targetPath As String = ResolveDownloadTarget(tmpname)
                 If targetPath Is Nothing Then Exit Sub
-                Dim IsDownOK As Boolean = ClientCXJsonAccess.HttpDownload(fdl_2.TempDownUrl, targetPath)
+                Dim IsDownOK As Boolean = ClientCXJsonAccess.HttpDownload(detail.TempDownUrl, targetPath)
                 If Not IsDownOK Then MsgBox(filename.Replace(".png", "") & " 下载失败")
             End If
         End If
