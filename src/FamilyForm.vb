@@ -118,8 +118,6 @@ Public Class FamilyForm
         If col.Count = 0 Then Return
 
 
-        Dim imageitemlist As New List(Of ImageItem)
-
         For i As Integer = 1 To col.Count
             Dim fileinfo As Model.FileAndDirectoryInfo = col(i)
             Dim detail As Model.FileDetail = Me.SysAPIObj.GetDownloadFileInfo(fileinfo.FileID)
@@ -177,8 +175,7 @@ Public Class FamilyForm
                 '可下载
                 Dim fileinfo As Model.FileAndDirectoryInfo = col(rfaName)
                 Dim detail As Model.FileDetail = Me.SysAPIObj.GetDownloadFileInfo(fileinfo.FileID)
-                Dim r2 As Boolean = ClientCXJsonAccess.HttpDownload(detail.NewTempDownUrl(), DownLoadPath & rfaName)
-                Return r2
+                Return ClientCXJsonAccess.HttpDownload(detail.NewTempDownUrl(), DownLoadPath & rfaName)
             End If
         End If
         Return False
@@ -284,9 +281,8 @@ Public Class FamilyForm
     Private Sub Btnup_Click(sender As Object, e As EventArgs)
         Dim btn As Button = sender
         Dim pageBox As TextBox = btn.Parent.Controls(3)
-        Dim total As Integer = 1
         If Not Integer.TryParse(pageBox.Text, Nothing) Then Return
-        If total = pageBox.Text Then Return
+        If CInt(pageBox.Text) = 1 Then Return
 
         pageBox.Text = CInt(pageBox.Text) - 1
     End Sub

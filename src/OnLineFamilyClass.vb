@@ -19,8 +19,7 @@ Public Class OnLineFamilyClass
     Public Function NewSysAPIObj() As CXUCSYSDLL.UcSysAPI
         SysAPIObj = New CXUCSYSDLL.UcSysAPI(ConfigurationManager.AppSettings("OnLineFamilyUrl"), "200002", "<password>")
 
-        Dim Obj As Object
-        Obj = SysAPIObj.GetFileDirectoryList("工作空间", "其他文档", 1, 20)
+        SysAPIObj.GetFileDirectoryList("工作空间", "其他文档", 1, 20)
 
         Return SysAPIObj
     End Function
